@@ -64,6 +64,7 @@ Public Class AttachmentTests
 
         Using answerer As New DialogAnswerer(accept:=False)
             window.ToolStripButton3.PerformClick()
+            Assert.StartsWith("Save As: ", answerer.Shown.Single)
         End Using
         Assert.Empty(Directory.GetFiles(_Target))
 
