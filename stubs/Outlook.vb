@@ -1,5 +1,6 @@
 ' Stand-in for Outlook's object model (Microsoft.Office.Interop.Outlook), which can't be had here.
-' Its current folder is a directory of .eml files, one MailItem a file in name order, read with MimeKit.
+' Its current folder is a directory of .eml files, one item a file in name order, read with MimeKit:
+' a delivery or read report (multipart/report) is a ReportItem, any other message a MailItem.
 Imports MimeKit
 
 Namespace Microsoft.Office.Interop.Outlook
@@ -57,7 +58,9 @@ Namespace Microsoft.Office.Interop.Outlook
         ''' <summary>1-based, as in Outlook.</summary>
         Default Public ReadOnly Property Item(ByVal index As Integer) As Object
             Get
-                Return New MailItem(_Files(index - 1))
+                Dim message As MimeMessage = MimeMessage.Load(_Files(index - 1))
+                If TypeOf message.Body Is MultipartReport Then Return New ReportItem
+                Return New MailItem(_Files(index - 1), message)
             End Get
         End Property
     End Class
@@ -67,8 +70,8 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property EntryID As String
         Public ReadOnly Property Attachments As Attachments
 
-        Friend Sub New(ByVal file As String)
-            _Message = MimeMessage.Load(file)
+        Friend Sub New(ByVal file As String, ByVal message As MimeMessage)
+            _Message = message
             EntryID = System.IO.Path.GetFileName(file)
             Attachments = New Attachments(_Message.Attachments.OfType(Of MimePart).ToList)
         End Sub
@@ -108,6 +111,10 @@ Namespace Microsoft.Office.Interop.Outlook
             window.Controls.Add(text)
             window.Show()
         End Sub
+    End Class
+
+    ''' <summary>A report in the folder; the add-in calls none of its members.</summary>
+    Public Class ReportItem
     End Class
 
     Public Class Attachments
