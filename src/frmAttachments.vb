@@ -53,7 +53,8 @@ Public Class frmAttachments
                 StatusBar1.Refresh()
                 ProgressBar1.Value = iLoop
 
-                myMessageItem = myFolderItems.Item(iLoop)
+                myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                If myMessageItem Is Nothing Then Continue For
                 myAttachments = myMessageItem.Attachments
 
                 If Not myAttachments Is Nothing Then
@@ -137,13 +138,14 @@ Public Class frmAttachments
             myFolderItems = applicationObject.ActiveExplorer.CurrentFolder.Items
             Dim strFileName As String
             For iLoop = 1 To myFolderItems.Count
-                myMessageItem = myFolderItems.Item(iLoop)
-                If myMessageItem.EntryID = Item.EntryID Then
+                myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                If Not myMessageItem Is Nothing AndAlso myMessageItem.EntryID = Item.EntryID Then
                     myAttachments = myMessageItem.Attachments
                     myAttachment = myAttachments(Item.AttachmentID)
                     Exit For
                 End If
             Next
+            If myAttachment Is Nothing Then Exit Sub
             strFileName = IO.Path.GetTempFileName
             strFileName = strFileName & "." & IO.Path.GetFileName(myAttachment.FileName)
             FilesList.Add(strFileName)
@@ -190,12 +192,12 @@ Public Class frmAttachments
             Dim iLoop As Integer
             myFolderItems = applicationObject.ActiveExplorer.CurrentFolder.Items
             For iLoop = 1 To myFolderItems.Count
-                myMessageItem = myFolderItems.Item(iLoop)
-                If myMessageItem.EntryID = Item.EntryID Then
+                myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                If Not myMessageItem Is Nothing AndAlso myMessageItem.EntryID = Item.EntryID Then
                     Exit For
                 End If
             Next
-            myMessageItem.Display()
+            If iLoop <= myFolderItems.Count Then myMessageItem.Display()
         End If
     End Sub
 
@@ -211,13 +213,14 @@ Public Class frmAttachments
             myFolderItems = applicationObject.ActiveExplorer.CurrentFolder.Items
             Dim strFileName As String
             For iLoop = 1 To myFolderItems.Count
-                myMessageItem = myFolderItems.Item(iLoop)
-                If myMessageItem.EntryID = Item.EntryID Then
+                myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                If Not myMessageItem Is Nothing AndAlso myMessageItem.EntryID = Item.EntryID Then
                     myAttachments = myMessageItem.Attachments
                     myAttachment = myAttachments(Item.AttachmentID)
                     Exit For
                 End If
             Next
+            If myAttachment Is Nothing Then Exit Sub
             strFileName = IO.Path.GetTempFileName
             strFileName = strFileName & "." & IO.Path.GetFileName(myAttachment.FileName)
             FilesList.Add(strFileName)
@@ -241,13 +244,14 @@ Public Class frmAttachments
             Dim iLoop As Integer
             myFolderItems = applicationObject.ActiveExplorer.CurrentFolder.Items
             For iLoop = 1 To myFolderItems.Count
-                myMessageItem = myFolderItems.Item(iLoop)
-                If myMessageItem.EntryID = Item.EntryID Then
+                myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                If Not myMessageItem Is Nothing AndAlso myMessageItem.EntryID = Item.EntryID Then
                     myAttachments = myMessageItem.Attachments
                     myAttachment = myAttachments(Item.AttachmentID)
                     Exit For
                 End If
             Next
+            If myAttachment Is Nothing Then Exit Sub
             Me.SaveFileDialog1.FileName = myAttachment.FileName
             Dim iResult As System.Windows.Forms.DialogResult
             iResult = Me.SaveFileDialog1.ShowDialog
@@ -277,15 +281,17 @@ Public Class frmAttachments
                     Item = Me.ListView1.Items(iLoop1).Tag
                     Dim iLoop As Integer
                     myFolderItems = applicationObject.ActiveExplorer.CurrentFolder.Items
+                    myAttachment = Nothing
 
                     For iLoop = 1 To myFolderItems.Count
-                        myMessageItem = myFolderItems.Item(iLoop)
-                        If myMessageItem.EntryID = Item.EntryID Then
+                        myMessageItem = TryCast(myFolderItems.Item(iLoop), Outlook.MailItem)
+                        If Not myMessageItem Is Nothing AndAlso myMessageItem.EntryID = Item.EntryID Then
                             myAttachments = myMessageItem.Attachments
                             myAttachment = myAttachments(Item.AttachmentID)
                             Exit For
                         End If
                     Next
+                    If myAttachment Is Nothing Then Continue For
                     Dim strFileName As String
                     strFileName = FolderBrowserDialog1.SelectedPath & "\" & IO.Path.GetFileName(myAttachment.FileName)
                     myAttachment.SaveAsFile(strFileName)

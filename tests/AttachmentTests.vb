@@ -7,6 +7,7 @@ Public Class AttachmentTests
     Private ReadOnly _Target As String = NewFolder()
 
     Public Sub New()
+        WriteReport(_Folder, "0")
         WriteMessage(_Folder, "1", "anna@example.com", "Report", Now, "report.txt", "figures.csv")
         WriteMessage(_Folder, "2", "boris@example.com", "Logo", Now, "logo.png")
     End Sub
@@ -25,11 +26,16 @@ Public Class AttachmentTests
         Dim written = Function() Directory.GetFiles(Path.GetTempPath, "tmp*").Where(Function(f) f.EndsWith(".report.txt") OrElse f.EndsWith(".logo.png")).ToList
         Dim before As List(Of String) = written()
 
+        Dim doubleClick = Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window.ListView1, {EventArgs.Empty})
+
         Using answerer As New DialogAnswerer
             window.ListView1.Items(0).Selected = True
             window.ToolStripButton2.PerformClick()
             window.ListView1.Items(2).Selected = True
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(window.ListView1, {EventArgs.Empty})
+            doubleClick()
+            ' Its message was moved away after the list was loaded: nothing opens.
+            File.Move(Path.Combine(_Folder, "2.eml"), Path.Combine(_Target, "2.eml"))
+            doubleClick()
 
             Assert.Equal(2, answerer.Shown.Count)
             Assert.All(answerer.Shown, Sub(shown) Assert.EndsWith(": File format not supported", shown))

@@ -30,16 +30,26 @@ Friend Module Harness
         message.WriteTo(Path.Combine(folder, name & ".eml"))
     End Sub
 
+    ''' <summary>Writes a delivery report, which Outlook's folder holds as a ReportItem.</summary>
+    Public Sub WriteReport(ByVal folder As String, ByVal name As String)
+        Dim message As New MimeMessage With {.Subject = "Undeliverable", .Body = New MultipartReport("delivery-status") From {New TextPart("plain") With {.Text = "Not delivered"}}}
+        message.From.Add(New MailboxAddress("", "postmaster@example.com"))
+        message.WriteTo(Path.Combine(folder, name & ".eml"))
+    End Sub
+
     ''' <summary>Starts the host over the folder, clicks its Attachments button and waits for the list.</summary>
     Public Function OpenAttachments(ByVal folder As String) As frmAttachments
         Explorer = OutlookHost.Start(folder, "DaltaDex.Connect")
         Explorer.Show()
         ExplorerButton.PerformClick()
         Dim window As frmAttachments = Nothing
-        WaitFor(Function()
-                    window = Application.OpenForms.OfType(Of frmAttachments).LastOrDefault
-                    Return window IsNot Nothing AndAlso window.StatusBar1.Text = LanguageConfig.Attachments.MessageReady
-                End Function)
+        ' A listing that fails shows its error, which is answered, and the wait times out.
+        Using answerer As New DialogAnswerer
+            WaitFor(Function()
+                        window = Application.OpenForms.OfType(Of frmAttachments).LastOrDefault
+                        Return window IsNot Nothing AndAlso window.StatusBar1.Text = LanguageConfig.Attachments.MessageReady
+                    End Function)
+        End Using
         Return window
     End Function
 

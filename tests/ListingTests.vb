@@ -9,6 +9,7 @@ Public Class ListingTests
     Public Sub ListsEveryAttachmentOfTheCurrentFolder()
         Dim folder As String = NewFolder()
         Dim received As New DateTimeOffset(2026, 12, 7, 9, 15, 0, TimeSpan.Zero)
+        WriteReport(folder, "0")
         WriteMessage(folder, "1", "anna@example.com", "Report", received, "report.txt", "figures.csv")
         WriteMessage(folder, "2", "boris@example.com", "Lunch", received)
         WriteMessage(folder, "3", "/O=ORG/OU=EXCHANGE/CN=RECIPIENTS/CN=JDOE", "Logo", received.AddDays(2), "logo.png")
