@@ -273,6 +273,7 @@ Public Class frmAttachments
             Dim iResult As DialogResult
             iResult = FolderBrowserDialog1.ShowDialog
             If iResult = Windows.Forms.DialogResult.OK Then
+                Dim SavedFiles As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
                 For iLoop1 As Integer = 0 To Me.ListView1.Items.Count - 1
                     StatusBar1.Text = LanguageConfig.Attachments.MessageSaveOf & _
                                       (iLoop1 + 1).ToString & " / " & _
@@ -294,6 +295,12 @@ Public Class frmAttachments
                     If myAttachment Is Nothing Then Continue For
                     Dim strFileName As String
                     strFileName = FolderBrowserDialog1.SelectedPath & "\" & IO.Path.GetFileName(myAttachment.FileName)
+                    Dim iCopy As Integer = 1
+                    Do Until SavedFiles.Add(strFileName)
+                        iCopy += 1
+                        strFileName = FolderBrowserDialog1.SelectedPath & "\" & IO.Path.GetFileNameWithoutExtension(myAttachment.FileName) & _
+                                      " (" & iCopy.ToString & ")" & IO.Path.GetExtension(myAttachment.FileName)
+                    Loop
                     myAttachment.SaveAsFile(strFileName)
                 Next
                 MsgBox(LanguageConfig.Attachments.MessageAllSaved, MsgBoxStyle.Information, APP_TITLE)

@@ -84,6 +84,7 @@ Public Class AttachmentTests
 
     <Fact>
     Public Sub SavesAllAttachmentsIntoTheChosenFolder()
+        WriteMessage(_Folder, "3", "boris@example.com", "Logo again", Now, "logo.png")
         Dim window As frmAttachments = OpenAttachments(_Folder)
         window.FolderBrowserDialog1.SelectedPath = _Target
 
@@ -94,5 +95,6 @@ Public Class AttachmentTests
         For Each attachment As String In {"report.txt", "figures.csv", "logo.png"}
             AssertFile(Path.Combine(_Target, attachment), attachment)
         Next
+        AssertFile(Path.Combine(_Target, "logo (2).png"), "logo.png")
     End Sub
 End Class
