@@ -79,8 +79,11 @@ Public Class frmAttachments
                         iconLarge = IconHandler.IconFromExtension(strExtension, _
                                         IconSize.Large)
                         If Not IsNothing(iconLarge) Then
+                            If IsNothing(iconThumbnail) Then ilsFiles.Images.Add(ilsFiles.Images(0))
                             ilsFilesLarge.Images.Add(iconLarge)
                             lstItem.ImageIndex = ilsFilesLarge.Images.Count - 1
+                        ElseIf Not IsNothing(iconThumbnail) Then
+                            ilsFilesLarge.Images.Add(ilsFilesLarge.Images(0))
                         End If
                         lstItem.SubItems.Add(myMessageItem.Subject)
                         If myMessageItem.SenderEmailType = "EX" Then
@@ -147,6 +150,7 @@ Public Class frmAttachments
             Next
             If myAttachment Is Nothing Then Exit Sub
             strFileName = IO.Path.GetTempFileName
+            FilesList.Add(strFileName)
             strFileName = strFileName & "." & IO.Path.GetFileName(myAttachment.FileName)
             FilesList.Add(strFileName)
             myAttachment.SaveAsFile(strFileName)
@@ -222,6 +226,7 @@ Public Class frmAttachments
             Next
             If myAttachment Is Nothing Then Exit Sub
             strFileName = IO.Path.GetTempFileName
+            FilesList.Add(strFileName)
             strFileName = strFileName & "." & IO.Path.GetFileName(myAttachment.FileName)
             FilesList.Add(strFileName)
             myAttachment.SaveAsFile(strFileName)
