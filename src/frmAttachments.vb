@@ -1,7 +1,6 @@
 Option Explicit On
 Imports Microsoft.Office.Interop
 Imports DaltaDex.IconHandler
-Imports VB = Microsoft.VisualBasic
 Public Class frmAttachments
     Private Const APP_TITLE As String = "SeltaZo Add-ins"
 
@@ -189,8 +188,6 @@ Public Class frmAttachments
         If Me.ListView1.SelectedItems.Count > 0 Then
             Dim myFolderItems As Outlook.Items
             Dim myMessageItem As Outlook.MailItem
-            Dim myAttachments As Outlook.Attachments
-            Dim myAttachment As Outlook.Attachment
             Dim Item As New TagItems2
             Item = Me.ListView1.SelectedItems(0).Tag
             Dim iLoop As Integer
